@@ -1,0 +1,11 @@
+Public Partial Class ChangePasswordSuccess
+    Inherits System.Web.UI.Page
+
+    ''' <summary>
+    ''' Nothing to load, since the page declares no server controls.
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class

@@ -1,0 +1,75 @@
+Imports System.Data.OleDb
+Imports System.Web.UI
+
+Public Class EditProfile
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The boxes are filled only on first load, so on postback the values the user typed are
+        ' not overwritten by the stored ones.
+        If Not IsPostBack Then
+            Dim tmpConStr As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+            Dim testConnection As OleDbConnection = New OleDbConnection(tmpConStr)
+            Dim selectomano As String = "SELECT * FROM Profiles WHERE Name=@f1"
+            Dim eroomano As OleDbCommand = New OleDbCommand(selectomano, testConnection)
+
+            eroomano.CommandType = CommandType.Text
+            eroomano.Parameters.AddWithValue("@f1", User.Identity.Name)
+            testConnection.Open()
+            Dim myreader As OleDbDataReader = eroomano.ExecuteReader()
+            ' With no matching row, both boxes stay empty.
+            If myreader.HasRows Then
+                myreader.Read()
+
+                ' Null columns are skipped, since CStr cannot convert DBNull.
+                If Not IsDBNull(myreader.Item("Email")) Then
+                    tb_email.Text = CStr(myreader.Item("Email"))
+                End If
+                If Not IsDBNull(myreader.Item("Description")) Then
+                    tb_Description.Text = CStr(myreader.Item("Description"))
+                End If
+            End If
+        End If
+    End Sub
+    Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Dim photo As String = ""
+        If upload_pic.HasFile Then
+            Dim review_id As Guid
+            review_id = Guid.NewGuid
+            ' A new GUID per upload keeps saved files from overwriting each other.
+            photo = review_id.ToString & ".jpg"
+            Dim savephoto As String = Request.MapPath("pictures") & "/" & photo
+            upload_pic.SaveAs(savephoto)
+        End If
+
+        Dim tmpConStr As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+        Dim testConnection As OleDbConnection = New OleDbConnection(tmpConStr)
+
+        Dim otropapel_sql As String
+        ' Without a new file, the Picture column is left unchanged.
+        If upload_pic.HasFile Then
+            otropapel_sql = "UPDATE Profiles SET Email=@f1,Description=@f2,Picture=@f3 WHERE Name=@f4"
+        Else
+            otropapel_sql = "UPDATE Profiles SET Email=@f1,Description=@f2 WHERE Name=@f4"
+        End If
+        Dim otropapel As OleDbCommand = New OleDbCommand(otropapel_sql, testConnection)
+
+        otropapel.CommandType = CommandType.Text
+
+        ' OleDb binds parameters by position, so they must be added in placeholder order; @f3 is
+        ' added only when its placeholder exists.
+        otropapel.Parameters.AddWithValue("@f1", tb_email.Text)
+        otropapel.Parameters.AddWithValue("@f2", tb_Description.Text)
+        If upload_pic.HasFile Then
+            otropapel.Parameters.AddWithValue("@f3", "pictures/" & photo)
+        End If
+        otropapel.Parameters.AddWithValue("@f4", User.Identity.Name)
+
+        testConnection.Open()
+        otropapel.ExecuteNonQuery()
+        otropapel.Dispose()
+        testConnection.Close()
+        testConnection.Dispose()
+        Response.Redirect("Profile.aspx?Name=" & User.Identity.Name)
+    End Sub
+End Class

@@ -1,0 +1,11 @@
+''' <summary>
+''' The ChangeUserPassword control does the work; this class adds no handlers.
+''' </summary>
+Public Class ChangePassword
+    Inherits System.Web.UI.Page
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class
