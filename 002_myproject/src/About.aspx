@@ -1,0 +1,12 @@
+<%@ Page Title="About" Language="vb" AutoEventWireup="false" CodeBehind="About.aspx.vb" Inherits="myproject.About" %>
+<!DOCTYPE html>
+<html>
+<head runat="server"><title>About</title></head>
+<body>
+    <form runat="server">
+        <h2>About</h2>
+        <p>A site where researchers share their researches, comment on them, tag and rate them.</p>
+        <a href="Default.aspx">Home</a>
+    </form>
+</body>
+</html>
