@@ -7,7 +7,7 @@ Public Class _Default
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         'Show the active users' options only to members of that role.
 
-        If User.IsInRole("ActiveUsers ") Then
+        If User.IsInRole("ActiveUsers") Then
             ph_activeUsers.Visible = True
 
         Else

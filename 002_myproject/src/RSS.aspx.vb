@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+Imports System.Data.OleDb
 Imports System.Xml
 Imports System.Text
 Imports System.Net.Cache
@@ -29,11 +29,11 @@ Partial Public Class test
         writer.WriteStartElement("channel")
 
         ' Retrieve first 10 records and add to RSS feed
-        Dim cmd As New SqlCommand("Select TOP 10 * From Articles ORDER BY ID DESC", New SqlConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString))
+        Dim cmd As New OleDbCommand("Select TOP 10 * From Articles ORDER BY ID DESC", New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString))
         cmd.Connection.Open()
         ' Rows must have Title, DateTimeAdded, Category and Article columns; the newest ten by ID
         ' become items.
-        Dim sdr As SqlDataReader = cmd.ExecuteReader()
+        Dim sdr As OleDbDataReader = cmd.ExecuteReader()
 
 
         ' Write channel elements (*dyanmic channel data and NOT items should go here)
