@@ -6,7 +6,7 @@
     <form runat="server">
         <p><a href="Default.aspx">Home</a></p>
         <h2>Change password</h2>
-        <asp:ChangePassword ID="ChangeUserPassword" runat="server" SuccessPageUrl="~/ChangePasswordSuccess.aspx" />
+        <asp:ChangePassword ID="ChangeUserPassword" runat="server" SuccessPageUrl="~/ChangePasswordSuccess.aspx" ContinueDestinationPageUrl="~/ChangePasswordSuccess.aspx" />
     </form>
 </body>
 </html>
