@@ -73,6 +73,19 @@ Public Class Browser
         Return Html
     End Function
 
+    ''' <summary>Posts a name and password to the Login control of the open page; true when it takes them.</summary>
+    Public Function LogIn(ByVal name As String, ByVal password As String) As Boolean
+        Post("UserName", name, "Password", password, "LoginButton", "Log In")
+        Return Not Text.Contains("Your login attempt was not successful")
+    End Function
+
+    ''' <summary>Changes the signed-in member's password through the ChangePassword control, then continues.</summary>
+    Public Sub ChangePassword(ByVal page As String, ByVal oldPassword As String, ByVal newPassword As String)
+        Open(page)
+        Post("CurrentPassword", oldPassword, "NewPassword", newPassword, "ConfirmNewPassword", newPassword, "ChangePasswordPushButton", "Change Password")
+        Post("ContinuePushButton", "Continue")
+    End Sub
+
     Public Shared Function NewName() As String
         Return "m" & Guid.NewGuid().ToString("N").Substring(0, 10)
     End Function

@@ -51,25 +51,33 @@ Public Class ResearchTests
         Dim b As New Browser("SITE002")
         b.Open("Login.aspx?ReturnUrl=%2fProfilesViewAll.aspx")
         Assert.Contains("Register.aspx?ReturnUrl=%2fProfilesViewAll.aspx", b.Html)
-        b.Post("UserName", name, "Password", "Wrong0ne!", "LoginButton", "Log In")
-        Assert.Contains("Your login attempt was not successful", b.Text)
-        b.Post("UserName", name, "Password", "Passw0rd!", "LoginButton", "Log In")
+        Assert.False(b.LogIn(name, "Wrong0ne!"))
+        Assert.True(b.LogIn(name, "Passw0rd!"))
         Assert.EndsWith("/ProfilesViewAll.aspx", b.Url.AbsolutePath)
     End Sub
 
     <Fact>
     Public Sub ChangedPasswordReplacesTheOldOne()
         Dim m = Member()
-        m.Item1.Open("ChangePassword.aspx")
-        m.Item1.Post("CurrentPassword", "Passw0rd!", "NewPassword", "N3w-pass!", "ConfirmNewPassword", "N3w-pass!", "ChangePasswordPushButton", "Change Password")
-        m.Item1.Post("ContinuePushButton", "Continue")
+        m.Item1.ChangePassword("ChangePassword.aspx", "Passw0rd!", "N3w-pass!")
         Assert.EndsWith("/ChangePasswordSuccess.aspx", m.Item1.Url.AbsolutePath)
-        For Each attempt In {("Passw0rd!", False), ("N3w-pass!", True)}
-            Dim b As New Browser("SITE002")
-            b.Open("Login.aspx")
-            b.Post("UserName", m.Item2, "Password", attempt.Item1, "LoginButton", "Log In")
-            Assert.Equal(attempt.Item2, Not b.Url.AbsolutePath.EndsWith("/Login.aspx"))
-        Next
+        Dim b As New Browser("SITE002")
+        b.Open("Login.aspx")
+        Assert.False(b.LogIn(m.Item2, "Passw0rd!"))
+        Assert.True(b.LogIn(m.Item2, "N3w-pass!"))
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationWithoutEmailCreatesNobody()
+        Dim b As New Browser("SITE002")
+        b.Open("Register.aspx")
+        Dim name As String = Browser.NewName()
+        b.Post("UserName", name, "Password", "Passw0rd!", "ConfirmPassword", "Passw0rd!", "Email", "", "StepNextButtonButton", "Create User")
+        Assert.EndsWith("/Register.aspx", b.Url.AbsolutePath)
+        b.Open("Login.aspx")
+        Assert.False(b.LogIn(name, "Passw0rd!"))
+        b.Open("ProfilesViewAll.aspx")
+        Assert.DoesNotContain(name, b.Html)
     End Sub
 
     <Fact>

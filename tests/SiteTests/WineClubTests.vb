@@ -57,9 +57,8 @@ Public Class WineClubTests
         Dim b As New Browser("SITE001")
         b.Open("Account/Login.aspx?ReturnUrl=%2fForum.aspx")
         Assert.Contains("Register.aspx?ReturnUrl=%2fForum.aspx", b.Html)
-        b.Post("UserName", name, "Password", "Wrong0ne!", "LoginButton", "Log In")
-        Assert.Contains("Your login attempt was not successful", b.Text)
-        b.Post("UserName", name, "Password", "Passw0rd!", "LoginButton", "Log In")
+        Assert.False(b.LogIn(name, "Wrong0ne!"))
+        Assert.True(b.LogIn(name, "Passw0rd!"))
         Assert.EndsWith("/Forum.aspx", b.Url.AbsolutePath)
         Assert.Contains("Welcome " & name, b.Text)
     End Sub
@@ -67,16 +66,13 @@ Public Class WineClubTests
     <Fact>
     Public Sub ChangedPasswordReplacesTheOldOne()
         Dim m = Member()
-        m.Item1.Open("Account/ChangePassword.aspx")
-        m.Item1.Post("CurrentPassword", "Passw0rd!", "NewPassword", "N3w-pass!", "ConfirmNewPassword", "N3w-pass!", "ChangePasswordPushButton", "Change Password")
-        m.Item1.Post("ContinuePushButton", "Continue")
+        m.Item1.ChangePassword("Account/ChangePassword.aspx", "Passw0rd!", "N3w-pass!")
         Assert.EndsWith("/Account/ChangePasswordSuccess.aspx", m.Item1.Url.AbsolutePath)
-        For Each attempt In {("Passw0rd!", False), ("N3w-pass!", True)}
-            Dim b As New Browser("SITE001")
-            b.Open("Account/Login.aspx")
-            b.Post("UserName", m.Item2, "Password", attempt.Item1, "LoginButton", "Log In")
-            Assert.Equal(attempt.Item2, b.Text.Contains("Welcome " & m.Item2))
-        Next
+        Dim b As New Browser("SITE001")
+        b.Open("Account/Login.aspx")
+        Assert.False(b.LogIn(m.Item2, "Passw0rd!"))
+        Assert.True(b.LogIn(m.Item2, "N3w-pass!"))
+        Assert.Contains("Welcome " & m.Item2, b.Text)
     End Sub
 
     <Fact>
@@ -85,8 +81,9 @@ Public Class WineClubTests
         Dim name As String = b.Register(Register, "")
         Assert.EndsWith("/Account/Register.aspx", b.Url.AbsolutePath)
         b.Open("Account/Login.aspx")
-        b.Post("UserName", name, "Password", "Passw0rd!", "LoginButton", "Log In")
-        Assert.Contains("Your login attempt was not successful", b.Text)
+        Assert.False(b.LogIn(name, "Passw0rd!"))
+        b.Open("Account/Profile.aspx?Name=" & name)
+        Assert.DoesNotContain(name, b.Text)
     End Sub
 
     <Fact>
