@@ -18,6 +18,7 @@ error_log $run/error.log;
 events {}
 http {
   access_log off;
+  client_max_body_size 4m;
   server {
     listen 127.0.0.1:$port;
     root $site;
