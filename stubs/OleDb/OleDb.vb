@@ -10,6 +10,9 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Friend ReadOnly Inner As DbConnection
+        ' Mono's SQLite leaves a closed connection's files open while a command or reader made on it
+        ' is undisposed, so Close disposes them first: OLE DB's Close releases them too.
+        Friend ReadOnly Opened As New List(Of IDisposable)
 
         Public Sub New(ByVal connectionString As String)
             Inner = DbProviderFactories.GetFactory("Mono.Data.Sqlite").CreateConnection()
@@ -21,6 +24,10 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Sub Close()
+            For i As Integer = Opened.Count - 1 To 0 Step -1
+                Opened(i).Dispose()
+            Next
+            Opened.Clear()
             Inner.Close()
         End Sub
 
@@ -72,11 +79,17 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Return ToSqlite().ExecuteNonQuery()
+            Using cmd As DbCommand = ToSqlite()
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(ToSqlite().ExecuteReader())
+            Dim cmd As DbCommand = ToSqlite()
+            Connection.Opened.Add(cmd)
+            Dim reader As DbDataReader = cmd.ExecuteReader()
+            Connection.Opened.Add(reader)
+            Return New OleDbDataReader(reader)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -111,6 +124,10 @@ Namespace Global.System.Data.OleDb
             Return Inner.Read()
         End Function
 
+        Public Sub Close()
+            Inner.Close()
+        End Sub
+
         Public Function GetValue(ByVal ordinal As Integer) As Object
             Return Inner.GetValue(ordinal)
         End Function
@@ -129,7 +146,7 @@ Namespace Global.System.Data.OleDb
 
         Public Function Fill(ByVal dataTable As DataTable) As Integer
             Dim before As Integer = dataTable.Rows.Count
-            Using reader As DbDataReader = SelectCommand.ToSqlite().ExecuteReader()
+            Using cmd As DbCommand = SelectCommand.ToSqlite(), reader As DbDataReader = cmd.ExecuteReader()
                 dataTable.Load(reader)
             End Using
             Return dataTable.Rows.Count - before
