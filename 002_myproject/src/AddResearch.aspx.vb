@@ -15,10 +15,13 @@ Public Class AddResearch
         guid = System.Guid.NewGuid
         ' The .jpg extension is fixed whatever type was uploaded.
         Dim researchImage As String = guid.ToString + ".jpg"
+        ' Without an upload no picture is stored.
+        Dim picture As Object = DBNull.Value
         If fu_picture.HasFile = True Then
             ' Images resolves against this page's folder; @f5 stores the same relative path.
             Dim pathToSave As String = Request.MapPath("Images") + "/" + researchImage
             Me.fu_picture.SaveAs(pathToSave)
+            picture = "Images/" + researchImage
 
         End If
 
@@ -31,15 +34,17 @@ Public Class AddResearch
         oleDbCommand.Parameters.AddWithValue("@f2", User.Identity.Name)
         oleDbCommand.Parameters.AddWithValue("@f3", tb_category.Text)
         oleDbCommand.Parameters.AddWithValue("@f4", tb_university.Text)
-        oleDbCommand.Parameters.AddWithValue("@f5", "Images/" + researchImage)
+        oleDbCommand.Parameters.AddWithValue("@f5", picture)
         oleDbCommand.Parameters.AddWithValue("@f6", tb_emailAddress.Text)
         oleDbCommand.Parameters.AddWithValue("@f7", tb_note.Text)
 
         oleDbConnection.Open()
 
-        oleDbCommand.ExecuteNonQuery()
-
-        oleDbConnection.Close()
+        Try
+            oleDbCommand.ExecuteNonQuery()
+        Finally
+            oleDbConnection.Close()
+        End Try
 
         Response.Redirect("AddSucceeded.aspx")
 

@@ -38,10 +38,12 @@ Public Class _Default
         ' OLE DB matches parameters by position, not by name, so these must be added in the same
         ' order as the placeholders in the SQL.
         cmd.Parameters.AddWithValue("@f2", tb_questionDetail.Text)
-        cmd.ExecuteNonQuery()
-
-        'Step 4 - close connection
-        con.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            'Step 4 - close connection
+            con.Close()
+        End Try
 
         ' Reached only if the insert did not throw, so the confirmation page follows a stored
         ' question.

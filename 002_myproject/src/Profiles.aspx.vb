@@ -5,9 +5,9 @@ Public Class Profiles
 
     End Sub
 
-    Protected Sub btn_userProfileEdit_Click(sender As Object, e As EventArgs) Handles btn_userProfileEdit.Click
-        ' Keeps the button visible only when the UserName request value equals the signed-in
-        ' user's name, otherwise hides it.
+    Protected Sub btn_userProfileEdit_Click(sender As Object, e As EventArgs) Handles btn_userProfileEdit.Click, Me.Load
+        ' On each load, keeps the button visible only when the UserName request value equals the
+        ' signed-in user's name, otherwise hides it.
         If Request.Params.Item("UserName") = User.Identity.Name Then
             btn_userProfileEdit.Visible = True
         Else

@@ -32,6 +32,8 @@ Public Class ProfilesEdit
                 End If
 
             End If
+            dr.Close()
+            conn.Close()
             
         End If
     End Sub
@@ -80,12 +82,14 @@ Public Class ProfilesEdit
 
         conn.Open()
 
-        comm.ExecuteNonQuery()
+        Try
+            comm.ExecuteNonQuery()
+        Finally
+            comm.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
 
-        comm.Dispose()
-        conn.Close()
-        conn.Dispose()
-
-        Response.Redirect("Profiles.aspx?UserName=" & User.Identity.Name)
+        Response.Redirect("Profiles.aspx?UserName=" & Server.UrlEncode(User.Identity.Name))
     End Sub
 End Class

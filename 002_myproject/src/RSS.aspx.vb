@@ -44,7 +44,7 @@ Partial Public Class test
         writer.WriteElementString("ttl", "60")                                                         'Time to live is the about of minites that it
         writer.WriteElementString("image", "http://samplefeed.example/media/logo.gif")                 'should stay in the XMLChannel cache until it
         ' The R format gives the RFC 1123 date pattern that RSS uses for dates.
-        writer.WriteElementString("lastBuildDate", String.Format("{0:R}", DateTime.Now))               'should be removed to be refilled
+        writer.WriteElementString("lastBuildDate", String.Format("{0:R}", DateTime.UtcNow))            'should be removed to be refilled
 
         ' Create and write item
         While sdr.Read
@@ -55,7 +55,7 @@ Partial Public Class test
             ' isPermaLink true tells readers the guid text is a URL they may open.
             writer.WriteStartElement("guid")                                                            'The guid is a unique id, and is this where the unique id is stored for the rss reader
             writer.WriteAttributeString("isPermaLink", "true")
-            writer.WriteString("http://www.samplefeed.example/")
+            writer.WriteString("http://www.samplefeed.example/" & sdr.Item("ID").ToString)
             writer.WriteEndElement()
             writer.WriteElementString("pubDate", String.Format("{0:R}", sdr.Item("DateTimeAdded")))
             writer.WriteStartElement("category")
@@ -67,6 +67,8 @@ Partial Public Class test
             writer.WriteElementString("description", sdr.Item("Article").ToString.Substring(0, Math.Min(100, sdr.Item("Article").ToString.Length)) + "..")
             writer.WriteEndElement()
         End While
+        sdr.Close()
+        cmd.Connection.Close()
 
         ' Close XmlTextWriter
         writer.WriteEndElement()

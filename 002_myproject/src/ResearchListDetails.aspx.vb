@@ -39,6 +39,7 @@ Partial Class ResearchListDetails
             dbcmdInsert.Parameters.AddWithValue("@f1", User.Identity.Name)
             dbcmdInsert.Parameters.AddWithValue("@f2", Request.Params("ID"))
             dbcmdInsert.ExecuteNonQuery()
+            dbConnection.Close()
 
         End If
     End Sub
@@ -107,6 +108,7 @@ Partial Class ResearchListDetails
         Dim TextBoxValues() As String
         ' With no new-tag text, only the checked tags are linked.
         If tb_addNewTag.Text = "" Then
+            dbConnection.Close()
             Exit Sub
         End If
         ' Parts are not trimmed: "a, b" gives "a" and " b", and "a,,b" gives an empty tag between
@@ -120,13 +122,15 @@ Partial Class ResearchListDetails
             dbcmdInsertNewTag.Parameters.AddWithValue("@f1", textboxvalue)
             dbcmdInsertNewTag.ExecuteNonQuery()
 
-            ' The highest ID is taken as the tag just inserted, which holds only while no other
-            ' row enters Tags between these two commands.
-            Dim sqlnewID As New OleDbCommand("SELECT TOP 1 ID FROM Tags ORDER BY ID DESC", dbConnection) 'Used to currently get the new
+            ' The newest tag of this text is the one just inserted; a tag of the same text that
+            ' another member adds meanwhile names the same tag.
+            Dim sqlnewID As New OleDbCommand("SELECT TOP 1 ID FROM Tags WHERE Tag = @f1 ORDER BY ID DESC", dbConnection) 'Used to currently get the new
+            sqlnewID.Parameters.AddWithValue("@f1", textboxvalue)
             Dim drNewTag As OleDbDataReader
             drNewTag = sqlnewID.ExecuteReader                                                             'Tags current ID
             drNewTag.Read()                                                                               'which is AutoNumber field
             Dim NewTagID As Object = drNewTag.GetValue(0)
+            drNewTag.Close()
 
             'at this point i have the newTagID and from the for next i can loop through this.
             Dim dbcmdSelect2 As OleDbCommand = New OleDbCommand(qryJunction, dbConnection) 'insert the new Tag into the ResearchTagJunction
@@ -136,6 +140,7 @@ Partial Class ResearchListDetails
             dbcmdSelect2.ExecuteNonQuery()
 
         Next
+        dbConnection.Close()
 
     End Sub
 
@@ -159,6 +164,7 @@ Partial Class ResearchListDetails
                 dbcmdSelect.ExecuteNonQuery()
             End If
         Next
+        dbConnection.Close()
 
     End Sub
 

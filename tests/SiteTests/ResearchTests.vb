@@ -15,9 +15,9 @@ Public Class ResearchTests
     End Function
 
     ''' <summary>Adds a research with a picture and returns its ID, read from the search on the home page.</summary>
-    Private Shared Function AddResearch(ByVal b As Browser, ByVal title As String) As String
+    Private Shared Function AddResearch(ByVal b As Browser, ByVal title As String, Optional ByVal upload As String = "fu_picture") As String
         b.Open("AddResearch.aspx")
-        b.PostWithPicture("fu_picture", "tb_title", title, "tb_note", "What we found", "tb_category", "Vision",
+        b.PostWithPicture(upload, "tb_title", title, "tb_note", "What we found", "tb_category", "Vision",
                           "tb_university", "Tel Aviv", "tb_emailAddress", "lab@example.org", "btn_addSubmit", "Add")
         Assert.EndsWith("/AddSucceeded.aspx", b.Url.AbsolutePath)
         b.Open("Default.aspx")
@@ -43,6 +43,8 @@ Public Class ResearchTests
         b.Open("ResearchListDetails.aspx?ID=" & id)
         Assert.Contains(title & " Vision Tel Aviv lab@example.org What we found", b.Text)
         Assert.Equal(4, b.Bytes(Regex.Match(b.Html, "src=""(Images/[^""]+\.jpg)""").Groups(1).Value).Length)
+        b.Open("ResearchListDetails.aspx?ID=" & AddResearch(b, Browser.NewName(), Nothing))
+        Assert.DoesNotContain("src=""Images/", b.Html)
     End Sub
 
     <Fact>
@@ -91,10 +93,12 @@ Public Class ResearchTests
         Assert.Matches("name=""btn_userProfileEdit""[^>]*ProfilesEdit\.aspx", b.Html)
         b.Open("ProfilesEdit.aspx")
         Assert.Contains("value=""Lovelace""", b.Html)
-        Dim second As String = Member().Item2
+        Dim second = Member()
+        second.Item1.Open("Profiles.aspx?UserName=" & m.Item2)
+        Assert.DoesNotContain("btn_userProfileEdit", second.Item1.Html)
         b.Open("ProfilesViewAll.aspx")
         Assert.Contains(m.Item2 & " Ada Lovelace", b.Text)
-        Assert.Contains("Profiles.aspx?UserName=" & second, b.Html)
+        Assert.Contains("Profiles.aspx?UserName=" & second.Item2, b.Html)
     End Sub
 
     <Fact>
@@ -180,6 +184,7 @@ Public Class ResearchTests
     Public Sub FeedListsTheNewestResearches()
         Dim b As New Browser("SITE002")
         Dim title As String = Browser.NewName()
+        AddResearch(b, Browser.NewName())
         AddResearch(b, title)
         b.Open("RSS.aspx")
         Dim feed As New XmlDocument()
@@ -188,5 +193,6 @@ Public Class ResearchTests
         Assert.InRange(items.Count, 1, 10)
         Assert.Equal(title, items(0)("title").InnerText)
         Assert.Equal("Vision", items(0)("category").InnerText)
+        Assert.Equal(items.Count, items.Cast(Of XmlNode)().Select(Function(i) i("guid").InnerText).Distinct().Count())
     End Sub
 End Class
