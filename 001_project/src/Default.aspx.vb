@@ -14,9 +14,8 @@ Partial Class _Default
 
     Protected Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        ' The profile is chosen by the signed-in member's name, sent unencoded as the Name query
-        ' value.
-        Response.Redirect("~/Account/Profile.aspx?Name=" + User.Identity.Name)
+        ' The profile is chosen by the signed-in member's name, sent as the Name query value.
+        Response.Redirect("~/Account/Profile.aspx?Name=" + Server.UrlEncode(User.Identity.Name))
     End Sub
 
 End Class

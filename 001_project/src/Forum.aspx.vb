@@ -14,8 +14,13 @@ Public Class Forum
         ' .jpg.
         Dim uploadfilename As String = guid.ToString + ".jpg"
         Dim filepath As String = Request.MapPath("pictures/uploads/") + "/" + uploadfilename
-        ' The file is saved before the insert, so a failed insert leaves the file behind.
-        Flup.SaveAs(filepath)
+        ' The file is saved before the insert, so a failed insert leaves the file behind. Without
+        ' an upload no picture is stored.
+        Dim picture As Object = DBNull.Value
+        If Flup.HasFile Then
+            Flup.SaveAs(filepath)
+            picture = "pictures/uploads/" + uploadfilename
+        End If
 
         Dim con As OleDbConnection
         con = New OleDbConnection(ConfigurationManager.ConnectionStrings("connectionstring").ConnectionString)
@@ -28,10 +33,13 @@ Public Class Forum
         cmd.Parameters.AddWithValue("@f1", Me.Tb_name.Text)
         cmd.Parameters.AddWithValue("@f2", Me.Tb_bn.Text)
         cmd.Parameters.AddWithValue("@f3", Me.Tb_d.Text)
-        cmd.Parameters.AddWithValue("@f4", "pictures/uploads/" + uploadfilename)
+        cmd.Parameters.AddWithValue("@f4", picture)
 
-        cmd.ExecuteNonQuery()
-        con.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            con.Close()
+        End Try
         Response.Redirect("Forum.aspx")
 
     End Sub

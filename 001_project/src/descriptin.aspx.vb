@@ -44,6 +44,8 @@ Partial Public Class descriptin
             ' A wine with no row in the count view shows 0.
             lbl_WineViews.Text = 0
         End If
+        rdr.Close()
+        cone1.Close()
 
     End Sub
 
@@ -120,6 +122,7 @@ Partial Public Class descriptin
             lbRating.Text = 0
         End If
         lbRating.Text = AvgLoc.ToString()
+        cone.Close()
 
     End Sub
 

@@ -49,6 +49,9 @@ Public Class WineClubTests
         b.Post("Button1", "My profile")
         Assert.EndsWith("/Account/Profile.aspx", b.Url.AbsolutePath)
         Assert.Contains("Name " & m.Item2, b.Text)
+        Dim other As New Browser("SITE001")
+        other.Open("Account/Profile.aspx?Name=" & m.Item2)
+        Assert.DoesNotContain("Edit profile", other.Html)
     End Sub
 
     <Fact>

@@ -29,6 +29,8 @@ Public Class EditProfile
                     tb_Description.Text = CStr(myreader.Item("Description"))
                 End If
             End If
+            myreader.Close()
+            testConnection.Close()
         End If
     End Sub
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -70,6 +72,6 @@ Public Class EditProfile
         otropapel.Dispose()
         testConnection.Close()
         testConnection.Dispose()
-        Response.Redirect("Profile.aspx?Name=" & User.Identity.Name)
+        Response.Redirect("Profile.aspx?Name=" & Server.UrlEncode(User.Identity.Name))
     End Sub
 End Class

@@ -2,7 +2,7 @@ Public Class Profile
     Inherits System.Web.UI.Page
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-
+        Button1.Visible = (Request.Params("Name") = User.Identity.Name)
     End Sub
 
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -10,7 +10,7 @@ Public Class Profile
         ' has the button hidden.
         If (Request.Params("Name") = User.Identity.Name) Then
             Button1.Visible = True
-            Response.Redirect("~/Account/EditProfile.aspx?Name=" & User.Identity.Name)
+            Response.Redirect("~/Account/EditProfile.aspx?Name=" & Server.UrlEncode(User.Identity.Name))
 
         Else
             Button1.Visible = False

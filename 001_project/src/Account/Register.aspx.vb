@@ -36,6 +36,7 @@ Partial Class Register
         con.Open()
 
         cmd.ExecuteNonQuery()
+        con.Close()
 
         ' Redirect ends the request, so the wizard's completion step is not shown.
         Response.Redirect("EditProfile.aspx")
