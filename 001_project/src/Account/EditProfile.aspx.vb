@@ -8,15 +8,15 @@ Public Class EditProfile
         ' The boxes are filled only on first load, so on postback the values the user typed are
         ' not overwritten by the stored ones.
         If Not IsPostBack Then
-            Dim tmpConStr As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
-            Dim testConnection As OleDbConnection = New OleDbConnection(tmpConStr)
-            Dim selectomano As String = "SELECT * FROM Profiles WHERE Name=@f1"
-            Dim eroomano As OleDbCommand = New OleDbCommand(selectomano, testConnection)
+            Dim connectionString As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+            Dim connection As OleDbConnection = New OleDbConnection(connectionString)
+            Dim selectSql As String = "SELECT * FROM Profiles WHERE Name=@f1"
+            Dim selectCommand As OleDbCommand = New OleDbCommand(selectSql, connection)
 
-            eroomano.CommandType = CommandType.Text
-            eroomano.Parameters.AddWithValue("@f1", User.Identity.Name)
-            testConnection.Open()
-            Dim myreader As OleDbDataReader = eroomano.ExecuteReader()
+            selectCommand.CommandType = CommandType.Text
+            selectCommand.Parameters.AddWithValue("@f1", User.Identity.Name)
+            connection.Open()
+            Dim myreader As OleDbDataReader = selectCommand.ExecuteReader()
             ' With no matching row, both boxes stay empty.
             If myreader.HasRows Then
                 myreader.Read()
@@ -30,48 +30,47 @@ Public Class EditProfile
                 End If
             End If
             myreader.Close()
-            testConnection.Close()
+            connection.Close()
         End If
     End Sub
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim photo As String = ""
         If upload_pic.HasFile Then
-            Dim review_id As Guid
-            review_id = Guid.NewGuid
+            Dim photoId As Guid = Guid.NewGuid
             ' A new GUID per upload keeps saved files from overwriting each other.
-            photo = review_id.ToString & ".jpg"
+            photo = photoId.ToString & ".jpg"
             Dim savephoto As String = Request.MapPath("pictures") & "/" & photo
             upload_pic.SaveAs(savephoto)
         End If
 
-        Dim tmpConStr As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
-        Dim testConnection As OleDbConnection = New OleDbConnection(tmpConStr)
+        Dim connectionString As String = System.Configuration.ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString
+        Dim connection As OleDbConnection = New OleDbConnection(connectionString)
 
-        Dim otropapel_sql As String
+        Dim updateSql As String
         ' Without a new file, the Picture column is left unchanged.
         If upload_pic.HasFile Then
-            otropapel_sql = "UPDATE Profiles SET Email=@f1,Description=@f2,Picture=@f3 WHERE Name=@f4"
+            updateSql = "UPDATE Profiles SET Email=@f1,Description=@f2,Picture=@f3 WHERE Name=@f4"
         Else
-            otropapel_sql = "UPDATE Profiles SET Email=@f1,Description=@f2 WHERE Name=@f4"
+            updateSql = "UPDATE Profiles SET Email=@f1,Description=@f2 WHERE Name=@f4"
         End If
-        Dim otropapel As OleDbCommand = New OleDbCommand(otropapel_sql, testConnection)
+        Dim updateCommand As OleDbCommand = New OleDbCommand(updateSql, connection)
 
-        otropapel.CommandType = CommandType.Text
+        updateCommand.CommandType = CommandType.Text
 
         ' OleDb binds parameters by position, so they must be added in placeholder order; @f3 is
         ' added only when its placeholder exists.
-        otropapel.Parameters.AddWithValue("@f1", tb_email.Text)
-        otropapel.Parameters.AddWithValue("@f2", tb_Description.Text)
+        updateCommand.Parameters.AddWithValue("@f1", tb_email.Text)
+        updateCommand.Parameters.AddWithValue("@f2", tb_Description.Text)
         If upload_pic.HasFile Then
-            otropapel.Parameters.AddWithValue("@f3", "pictures/" & photo)
+            updateCommand.Parameters.AddWithValue("@f3", "pictures/" & photo)
         End If
-        otropapel.Parameters.AddWithValue("@f4", User.Identity.Name)
+        updateCommand.Parameters.AddWithValue("@f4", User.Identity.Name)
 
-        testConnection.Open()
-        otropapel.ExecuteNonQuery()
-        otropapel.Dispose()
-        testConnection.Close()
-        testConnection.Dispose()
+        connection.Open()
+        updateCommand.ExecuteNonQuery()
+        updateCommand.Dispose()
+        connection.Close()
+        connection.Dispose()
         Response.Redirect("Profile.aspx?Name=" & Server.UrlEncode(User.Identity.Name))
     End Sub
 End Class
