@@ -74,16 +74,16 @@ Partial Public Class descriptin
         Dim WineID As String = Request.Params("ID")
         Dim cone As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
 
-        Dim SqlStr5 As String = "delete from rate where Rater=@f1 and PhotoFkid=@f2"
-        Dim command5 As New OleDb.OleDbCommand(SqlStr5, cone)
+        Dim deleteSql As String = "delete from rate where Rater=@f1 and PhotoFkid=@f2"
+        Dim deleteCommand As New OleDb.OleDbCommand(deleteSql, cone)
         cone.Open()
-        command5.Parameters.AddWithValue("@f1", User.Identity.Name)
-        command5.Parameters.AddWithValue("@f2", Request.Params("ID"))
-        command5.ExecuteNonQuery()
+        deleteCommand.Parameters.AddWithValue("@f1", User.Identity.Name)
+        deleteCommand.Parameters.AddWithValue("@f2", Request.Params("ID"))
+        deleteCommand.ExecuteNonQuery()
         cone.Close()
 
-        Dim SqlStr1 As String = "insert into rate(Rating,PhotoFkid,Rater) values (@f1,@f2,@f3)"
-        Dim cmd As New OleDb.OleDbCommand(SqlStr1, cone)
+        Dim insertSql As String = "insert into rate(Rating,PhotoFkid,Rater) values (@f1,@f2,@f3)"
+        Dim cmd As New OleDb.OleDbCommand(insertSql, cone)
         cone.Open()
         cmd.Parameters.AddWithValue("@f1", Rating1.CurrentRating)
         cmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
@@ -103,16 +103,13 @@ Partial Public Class descriptin
     ''' </summary>
     Private Sub avgBind()
         Dim cone As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-        Dim WineIDDD As String = Request.Params("ID")
+        Dim WineID As String = Request.Params("ID")
 
-        Dim Arvg As Single = 0
-        Dim Sum As Single = 0
-        Dim Count As Single = 0
         Dim AvgLoc As Single = 0
         Dim dt As DataTable = New DataTable()
         cone.Open()
         Dim cmd As New OleDb.OleDbCommand("SELECT rate.PhotoFkid, AVG(Rating) AS AverageRating FROM(rate) WHERE PhotoFkid=@f1  GROUP BY PhotoFkid", cone)
-        cmd.Parameters.AddWithValue("@f1", WineIDDD)
+        cmd.Parameters.AddWithValue("@f1", WineID)
         Dim adapter As New OleDb.OleDbDataAdapter(cmd)
         adapter.Fill(dt)
         If dt.Rows.Count <> 0 Then
@@ -132,7 +129,7 @@ Partial Public Class descriptin
     ''' one empty piece.
     ''' </summary>
     Protected Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim WineIDD As String = Request.Params("ID")
+        Dim WineID As String = Request.Params("ID")
         Dim conecTag As New OleDb.OleDbConnection(ConfigurationManager.ConnectionStrings("connectionString").ConnectionString)
         conecTag.Open()
         ' יצירת מערך טאגים מתוך ה- TEXTBOX
@@ -164,7 +161,7 @@ Partial Public Class descriptin
             Dim CmdWineTagJunction As OleDb.OleDbCommand
             CmdWineTagJunction = New OleDb.OleDbCommand("insert into Winetagjunction (TagFkid,WineFkid) values (@f1,@f2)", conecTag)
             CmdWineTagJunction.Parameters.AddWithValue("@f1", myID)
-            CmdWineTagJunction.Parameters.AddWithValue("@f2", WineIDD)
+            CmdWineTagJunction.Parameters.AddWithValue("@f2", WineID)
             CmdWineTagJunction.ExecuteNonQuery()
         Next
 
@@ -176,7 +173,7 @@ Partial Public Class descriptin
                 Dim sqlStr3 As String = "INSERT INTO WinetagJunction(TagFkid,WineFkid) VALUES (@f1,@f2)"
                 Dim cmd1 As New OleDbCommand(sqlStr3, conecTag)
                 cmd1.Parameters.AddWithValue("@f1", li.Value)
-                cmd1.Parameters.AddWithValue("@f2", WineIDD)
+                cmd1.Parameters.AddWithValue("@f2", WineID)
                 cmd1.ExecuteNonQuery()
             End If
         Next
