@@ -9,10 +9,8 @@ Public Class AddResearch
     End Sub
 
     Protected Sub btn_addSubmit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_addSubmit.Click
-        Dim guid As System.Guid
-        guid = New System.Guid
         ' A new GUID names the picture file so uploads do not overwrite each other.
-        guid = System.Guid.NewGuid
+        Dim guid As System.Guid = System.Guid.NewGuid
         ' The .jpg extension is fixed whatever type was uploaded.
         Dim researchImage As String = guid.ToString + ".jpg"
         ' Without an upload no picture is stored.
@@ -27,8 +25,8 @@ Public Class AddResearch
 
 
         Dim oleDbConnection As OleDbConnection = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-        Dim inserCommand As String = "INSERT INTO Researches (Title,AddedBy,FieldOfStudy,University,FirstPagePicture,Contact,Description) VALUES (@f1,@f2,@f3,@f4,@f5,@f6,@f7)"
-        Dim oleDbCommand As OleDbCommand = New OleDbCommand(inserCommand, oleDbConnection)
+        Dim insertSql As String = "INSERT INTO Researches (Title,AddedBy,FieldOfStudy,University,FirstPagePicture,Contact,Description) VALUES (@f1,@f2,@f3,@f4,@f5,@f6,@f7)"
+        Dim oleDbCommand As OleDbCommand = New OleDbCommand(insertSql, oleDbConnection)
         ' OLE DB binds by position, so keep Add calls in the INSERT's column order.
         oleDbCommand.Parameters.AddWithValue("@f1", tb_title.Text)
         oleDbCommand.Parameters.AddWithValue("@f2", User.Identity.Name)

@@ -43,12 +43,8 @@ Public Class ProfilesEdit
 
         ' A new GUID name per upload keeps files from overwriting each other.
         If fu_userProfilePicture.HasFile Then
-            'Creating Early Bound Variable / Datatype
-            Dim strGUID As New Guid
-            'Getting New strGUID
-            strGUID = Guid.NewGuid
-            'Assigning String to Variable
-            strFileName = strGUID.ToString() & ".jpg"
+            Dim guid As Guid = Guid.NewGuid
+            strFileName = guid.ToString() & ".jpg"
             Dim filelocation As String = Request.MapPath("Images") & "/" & strFileName
             fu_userProfilePicture.SaveAs(filelocation)
         End If

@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Net.Cache
 Imports System.Security.Cryptography
 Imports System.Configuration
-Partial Public Class test
+Partial Public Class RSS
     Inherits System.Web.UI.Page
 
     ''' <summary>

@@ -18,13 +18,9 @@ Public Class Register
         ' Signs the new member in with a non-persistent cookie.
         FormsAuthentication.SetAuthCookie(RegisterUser.UserName, False)
 
-        Dim continueUrl As String = RegisterUser.ContinueDestinationPageUrl
-        If String.IsNullOrEmpty(continueUrl) Then
-            continueUrl = "~/"
-        End If
         Dim oleDbConnection As OleDbConnection = New OleDbConnection(ConfigurationManager.ConnectionStrings("ConnectionString").ConnectionString)
-        Dim inserCommand As String = "INSERT INTO UserProfiles (UserName) VALUES (@f1)"
-        Dim oleDbCommand As OleDbCommand = New OleDbCommand(inserCommand, oleDbConnection)
+        Dim insertSql As String = "INSERT INTO UserProfiles (UserName) VALUES (@f1)"
+        Dim oleDbCommand As OleDbCommand = New OleDbCommand(insertSql, oleDbConnection)
 
         oleDbConnection.Open()
 

@@ -56,7 +56,7 @@ Partial Class ResearchListDetails
         dbcmdCommentInsert.Parameters.AddWithValue("@f1", User.Identity.Name)
         dbcmdCommentInsert.Parameters.AddWithValue("@f2", tb_commentPlaintext.Text)
         dbcmdCommentInsert.Parameters.AddWithValue("@f3", tb_commentTitle.Text)
-        dbcmdCommentInsert.Parameters.AddWithValue("@f3", Request.Params("ID"))
+        dbcmdCommentInsert.Parameters.AddWithValue("@f4", Request.Params("ID"))
         dbConnection.Open()
         dbcmdCommentInsert.ExecuteNonQuery()
 
@@ -133,11 +133,11 @@ Partial Class ResearchListDetails
             drNewTag.Close()
 
             'at this point i have the newTagID and from the for next i can loop through this.
-            Dim dbcmdSelect2 As OleDbCommand = New OleDbCommand(qryJunction, dbConnection) 'insert the new Tag into the ResearchTagJunction
-            dbcmdSelect2.CommandType = CommandType.Text
-            dbcmdSelect2.Parameters.AddWithValue("@f1", Request.Params("ID"))
-            dbcmdSelect2.Parameters.AddWithValue("@f2", NewTagID) '<<< uses the @ID saved earlier
-            dbcmdSelect2.ExecuteNonQuery()
+            Dim dbcmdNewTagJunction As OleDbCommand = New OleDbCommand(qryJunction, dbConnection) 'insert the new Tag into the ResearchTagJunction
+            dbcmdNewTagJunction.CommandType = CommandType.Text
+            dbcmdNewTagJunction.Parameters.AddWithValue("@f1", Request.Params("ID"))
+            dbcmdNewTagJunction.Parameters.AddWithValue("@f2", NewTagID) '<<< uses the @ID saved earlier
+            dbcmdNewTagJunction.ExecuteNonQuery()
 
         Next
         dbConnection.Close()
